@@ -1,0 +1,184 @@
+Imports System.IO
+Imports System.Net
+Imports ICSharpCode.SharpZipLib.Zip
+Imports Microsoft.VisualBasic.FileIO
+
+Public Class Form1
+    Dim poolUrl = "http://www.pool.com/Downloads/PoolDeletingDomainsList.zip"
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Control.CheckForIllegalCrossThreadCalls = False
+
+    End Sub
+
+    Private Sub btnSetDir_Click(sender As Object, e As EventArgs) Handles btnSetDir.Click
+        Dim fldStatus As DialogResult
+        fldStatus = fldBrowser.ShowDialog()
+        If fldStatus = System.Windows.Forms.DialogResult.OK Then
+            txtDir.Text = fldBrowser.SelectedPath
+            btnStart.Enabled = True
+        End If
+    End Sub
+
+    Private Sub btnAbout_Click(sender As Object, e As EventArgs) Handles btnAbout.Click
+        frmAbout.Show()
+    End Sub
+
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+
+        btnStart.Enabled = False
+        btnSetDir.Enabled = False
+        btnCancel.Visible = True
+
+        Dim downloadPath As String
+        downloadPath = txtDir.Text & "\PoolDeleteingDomains.zip"
+
+        Dim htmlClient As New WebClient
+        AddHandler htmlClient.DownloadProgressChanged, AddressOf client_ProgressChanged
+        AddHandler htmlClient.DownloadFileCompleted, AddressOf client_DownloadCompleted
+        htmlClient.DownloadFileAsync(New Uri(poolUrl), downloadPath)
+        tsStatus.Text = "Downloading"
+
+    End Sub
+
+    Private Sub client_ProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs)
+        Dim bytesIn As Double = Double.Parse(e.BytesReceived.ToString())
+        Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
+        Dim percentage As Double = bytesIn / totalBytes * 100
+        tsProgress.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+
+    End Sub
+
+    Private Sub client_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
+
+        bgWorker.RunWorkerAsync()
+
+    End Sub
+
+
+    Private Sub bgWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWorker.DoWork
+        tsStatus.Text = "Download Complete"
+        tsProgress.Value = 0
+        Dim extractDir As New FastZip
+        extractDir.ExtractZip(txtDir.Text & "\PoolDeleteingDomains.zip", txtDir.Text, "")
+        Dim lineCount As Integer = File.ReadAllLines(txtDir.Text & "\PoolDeletingDomainsList.txt").Length
+        tsProgress.Maximum = lineCount
+
+        Dim outFilePath As String
+        Dim outFile As StreamWriter
+
+        Dim htmlHeader As String
+        Dim htmlFooter As String
+        If rdoXML.Checked Then
+            htmlHeader = "<?xml version=""1.0"" standalone=""yes""?>" + System.Environment.NewLine + "<domainList>"
+            htmlFooter = "</domainList>"
+
+        End If
+
+        Using MyReader As New TextFieldParser(txtDir.Text & "\PoolDeletingDomainsList.txt")
+            MyReader.TextFieldType = FieldType.Delimited
+            MyReader.SetDelimiters(",")
+            Dim currentRow As String()
+            'Loop through all fields in the file.
+            'Corrupt lines are skipped and parsing continues.
+            Dim csvString, xmlString As String
+            Dim currentDomainName, currentDomainTLD, fileName, expireDateString As String
+            Dim currentDate, currentCharCount As Integer
+            While Not MyReader.EndOfData
+                If bgWorker.CancellationPending = True Then
+                    e.Cancel = True
+                    Exit While
+                Else
+                    Try
+                        'build a fileWriter using a stream based on Current Output Type and Domain Name
+                        currentRow = MyReader.ReadFields()
+                        currentDate = InStr(currentRow(0), ".")
+                        currentDomainName = currentRow(0).Substring(0, currentDate - 1)
+                        currentDomainTLD = currentRow(0).Substring(currentDate)
+                        currentCharCount = currentDomainName.Length
+                        expireDateString = Replace(currentRow(1), " 12:00:00 AM", "")
+                        If currentCharCount <= 5 Then
+                            fileName = currentCharCount.ToString & "_chars-" & currentDomainTLD & "-" & Replace(expireDateString, "/", "-")
+                        Else
+                            fileName = currentDomainTLD & "-" & Replace(expireDateString, "/", "-")
+                        End If
+                        If rdoCSV.Checked = True Then
+                            fileName = fileName & ".csv"
+                        ElseIf rdoXML.Checked = True Then
+                            fileName = fileName & ".xml"
+                        ElseIf rdoJSON.Checked = True Then
+                            fileName = fileName & ".json"
+                        End If
+
+                        csvString = currentDomainName & "," & currentDomainTLD & "," & currentCharCount & "," & expireDateString
+
+                        xmlString = "<domain><name>" & currentDomainName & "</name><tld>" & currentDomainTLD & "</tld><charCount>" & currentCharCount.ToString & "</charCount><expireDate>" & expireDateString & "</expireDate></domain>"
+
+                        outFilePath = txtDir.Text & "\" & fileName
+                        If IsInsideFolder(txtDir.Text, outFilePath) Then
+                            If Not System.IO.File.Exists(outFilePath) Then
+                                outFile = System.IO.File.CreateText(outFilePath)
+                                outFile.Close()
+                            End If
+
+                            outFile = System.IO.File.AppendText(txtDir.Text & "\" & fileName)
+                            outFile.WriteLine(csvString)
+                            outFile.Close()
+                        End If
+                        tsStatus.Text = MyReader.LineNumber & " of " & lineCount.ToString & " Domains"
+
+
+                        If MyReader.LineNumber = -1 Then
+                            tsProgress.Value = tsProgress.Maximum
+                            tsStatus.Text = tsProgress.Maximum.ToString & " Domains Processed"
+                        Else
+                            tsProgress.Value = CType(MyReader.LineNumber, Integer)
+                        End If
+
+                        StatusStrip1.Update()
+
+                    Catch ex As MalformedLineException
+                    End Try
+                End If
+
+            End While
+        End Using
+
+    End Sub
+
+    Private Sub bgWorker_RunWorkerCompleted(sender As Object, e As System.ComponentModel.RunWorkerCompletedEventArgs) Handles bgWorker.RunWorkerCompleted
+
+        If e.Cancelled = True Then
+            tsStatus.Text = "Canceled By User"
+        End If
+
+        If e.Error IsNot Nothing Then
+            MsgBox("error!")
+        End If
+
+        btnCancel.Visible = False
+        btnSetDir.Enabled = True
+        btnStart.Enabled = True
+
+        If File.Exists(txtDir.Text & "\PoolDeleteingDomains.zip") Then
+            File.Delete(txtDir.Text & "\PoolDeleteingDomains.zip")
+        End If
+
+        If File.Exists(txtDir.Text & "\PoolDeletingDomainsList.txt") Then
+            File.Delete(txtDir.Text & "\PoolDeletingDomainsList.txt")
+        End If
+
+
+    End Sub
+
+    Private Sub btnCancel_Click(sender As Object, e As EventArgs) Handles btnCancel.Click
+        bgWorker.CancelAsync()
+
+    End Sub
+
+    Private Function IsInsideFolder(ByVal baseDir As String, ByVal candidate As String) As Boolean
+        Dim basePath As String = Path.GetFullPath(If(String.IsNullOrEmpty(baseDir), Path.DirectorySeparatorChar.ToString(), baseDir)).TrimEnd(Path.DirectorySeparatorChar, Path.AltDirectorySeparatorChar) & Path.DirectorySeparatorChar
+        Dim fullPath As String = Path.GetFullPath(candidate)
+        Return fullPath.StartsWith(basePath, StringComparison.OrdinalIgnoreCase)
+    End Function
+End Class

@@ -1,0 +1,3 @@
+Class StreamWriter
+
+End Class
