@@ -65,7 +65,7 @@ Public Class Form1
         tsProgress.Maximum = lineCount
 
         Dim outFilePath As String
-        Dim outFile As StreamWriter
+        Dim outFile As System.IO.StreamWriter
 
         Dim htmlHeader As String
         Dim htmlFooter As String
