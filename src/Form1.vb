@@ -57,12 +57,14 @@ Public Class Form1
 
 
     Private Sub bgWorker_DoWork(sender As Object, e As System.ComponentModel.DoWorkEventArgs) Handles bgWorker.DoWork
-        tsStatus.Text = "Download Complete"
-        tsProgress.Value = 0
+        Me.Invoke(Sub()
+                      tsStatus.Text = "Download Complete"
+                      tsProgress.Value = 0
+                  End Sub)
         Dim extractDir As New FastZip
         extractDir.ExtractZip(txtDir.Text & "\PoolDeleteingDomains.zip", txtDir.Text, "")
         Dim lineCount As Integer = File.ReadAllLines(txtDir.Text & "\PoolDeletingDomainsList.txt").Length
-        tsProgress.Maximum = lineCount
+        Me.Invoke(Sub() tsProgress.Maximum = lineCount)
 
         Dim outFilePath As String
         Dim outFile As System.IO.StreamWriter
@@ -125,17 +127,19 @@ Public Class Form1
                             outFile.WriteLine(csvString)
                             outFile.Close()
                         End If
-                        tsStatus.Text = MyReader.LineNumber & " of " & lineCount.ToString & " Domains"
+                        Me.Invoke(Sub()
+                                      tsStatus.Text = MyReader.LineNumber & " of " & lineCount.ToString & " Domains"
 
 
-                        If MyReader.LineNumber = -1 Then
-                            tsProgress.Value = tsProgress.Maximum
-                            tsStatus.Text = tsProgress.Maximum.ToString & " Domains Processed"
-                        Else
-                            tsProgress.Value = CType(MyReader.LineNumber, Integer)
-                        End If
+                                      If MyReader.LineNumber = -1 Then
+                                          tsProgress.Value = tsProgress.Maximum
+                                          tsStatus.Text = tsProgress.Maximum.ToString & " Domains Processed"
+                                      Else
+                                          tsProgress.Value = CType(MyReader.LineNumber, Integer)
+                                      End If
 
-                        StatusStrip1.Update()
+                                      StatusStrip1.Update()
+                                  End Sub)
 
                     Catch ex As MalformedLineException
                     End Try
