@@ -7,7 +7,6 @@ Public Class Form1
     Dim poolUrl = "http://www.pool.com/Downloads/PoolDeletingDomainsList.zip"
 
     Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Control.CheckForIllegalCrossThreadCalls = False
 
     End Sub
 
@@ -45,13 +44,17 @@ Public Class Form1
         Dim bytesIn As Double = Double.Parse(e.BytesReceived.ToString())
         Dim totalBytes As Double = Double.Parse(e.TotalBytesToReceive.ToString())
         Dim percentage As Double = bytesIn / totalBytes * 100
-        tsProgress.Value = Integer.Parse(Math.Truncate(percentage).ToString())
+        If totalBytes > 0 Then tsProgress.Value = Integer.Parse(Math.Truncate(percentage).ToString())
 
     End Sub
 
     Private Sub client_DownloadCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs)
 
-        bgWorker.RunWorkerAsync()
+        If e.Error Is Nothing Then
+            bgWorker.RunWorkerAsync()
+        Else
+            bgWorker_RunWorkerCompleted(bgWorker, New System.ComponentModel.RunWorkerCompletedEventArgs(Nothing, e.Error, e.Cancelled))
+        End If
 
     End Sub
 
@@ -61,9 +64,10 @@ Public Class Form1
                       tsStatus.Text = "Download Complete"
                       tsProgress.Value = 0
                   End Sub)
+        Dim outDir As String = Me.Invoke(Function() txtDir.Text)
         Dim extractDir As New FastZip
-        extractDir.ExtractZip(txtDir.Text & "\PoolDeleteingDomains.zip", txtDir.Text, "")
-        Dim lineCount As Integer = File.ReadAllLines(txtDir.Text & "\PoolDeletingDomainsList.txt").Length
+        extractDir.ExtractZip(outDir & "\PoolDeleteingDomains.zip", outDir, "")
+        Dim lineCount As Integer = File.ReadAllLines(outDir & "\PoolDeletingDomainsList.txt").Length
         Me.Invoke(Sub() tsProgress.Maximum = lineCount)
 
         Dim outFilePath As String
@@ -77,7 +81,7 @@ Public Class Form1
 
         End If
 
-        Using MyReader As New TextFieldParser(txtDir.Text & "\PoolDeletingDomainsList.txt")
+        Using MyReader As New TextFieldParser(outDir & "\PoolDeletingDomainsList.txt")
             MyReader.TextFieldType = FieldType.Delimited
             MyReader.SetDelimiters(",")
             Dim currentRow As String()
@@ -116,14 +120,14 @@ Public Class Form1
 
                         xmlString = "<domain><name>" & currentDomainName & "</name><tld>" & currentDomainTLD & "</tld><charCount>" & currentCharCount.ToString & "</charCount><expireDate>" & expireDateString & "</expireDate></domain>"
 
-                        outFilePath = txtDir.Text & "\" & fileName
-                        If IsInsideFolder(txtDir.Text, outFilePath) Then
+                        outFilePath = outDir & "\" & fileName
+                        If IsInsideFolder(outDir, outFilePath) Then
                             If Not System.IO.File.Exists(outFilePath) Then
                                 outFile = System.IO.File.CreateText(outFilePath)
                                 outFile.Close()
                             End If
 
-                            outFile = System.IO.File.AppendText(txtDir.Text & "\" & fileName)
+                            outFile = System.IO.File.AppendText(outDir & "\" & fileName)
                             outFile.WriteLine(csvString)
                             outFile.Close()
                         End If
@@ -142,6 +146,7 @@ Public Class Form1
                                   End Sub)
 
                     Catch ex As MalformedLineException
+                    Catch ex As ArgumentOutOfRangeException
                     End Try
                 End If
 
@@ -157,7 +162,7 @@ Public Class Form1
         End If
 
         If e.Error IsNot Nothing Then
-            MsgBox("error!")
+            MsgBox("error!" & vbCrLf & e.Error.Message)
         End If
 
         btnCancel.Visible = False

@@ -74,10 +74,10 @@ Public Class JobTests
     End Sub
 
     <Fact>
-    Public Sub Start_ShowsErrorAndCleansUpWhenARowHasNoDot()
+    Public Sub Start_ShowsErrorAndCleansUpWhenARowHasNoDate()
         Dim form As Form1 = NewForm()
         Dim shown As String = Nothing
-        Dim folder As String = RunList(form, {"abc.com,12/17/2026 12:00:00 AM", "nodot,12/17/2026 12:00:00 AM"},
+        Dim folder As String = RunList(form, {"abc.com,12/17/2026 12:00:00 AM", "nodate.com"},
                                        Sub() AnswerDialog(Sub(box)
                                                               shown = box.GetType().Name
                                                               box.Close()
