@@ -32,10 +32,10 @@ Public Class Form1
         Dim downloadPath As String
         downloadPath = txtDir.Text & "\PoolDeleteingDomains.zip"
 
-        Dim htmlClient As New WebClient
-        AddHandler htmlClient.DownloadProgressChanged, AddressOf client_ProgressChanged
-        AddHandler htmlClient.DownloadFileCompleted, AddressOf client_DownloadCompleted
-        htmlClient.DownloadFileAsync(New Uri(poolUrl), downloadPath)
+        Dim downloadClient As New WebClient
+        AddHandler downloadClient.DownloadProgressChanged, AddressOf client_ProgressChanged
+        AddHandler downloadClient.DownloadFileCompleted, AddressOf client_DownloadCompleted
+        downloadClient.DownloadFileAsync(New Uri(poolUrl), downloadPath)
         tsStatus.Text = "Downloading"
 
     End Sub
@@ -65,19 +65,19 @@ Public Class Form1
                       tsProgress.Value = 0
                   End Sub)
         Dim outDir As String = Me.Invoke(Function() txtDir.Text)
-        Dim extractDir As New FastZip
-        extractDir.ExtractZip(outDir & "\PoolDeleteingDomains.zip", outDir, "")
+        Dim zipExtractor As New FastZip
+        zipExtractor.ExtractZip(outDir & "\PoolDeleteingDomains.zip", outDir, "")
         Dim lineCount As Integer = File.ReadAllLines(outDir & "\PoolDeletingDomainsList.txt").Length
         Me.Invoke(Sub() tsProgress.Maximum = lineCount)
 
         Dim outFilePath As String
         Dim outFile As System.IO.StreamWriter
 
-        Dim htmlHeader As String
-        Dim htmlFooter As String
+        Dim xmlHeader As String
+        Dim xmlFooter As String
         If rdoXML.Checked Then
-            htmlHeader = "<?xml version=""1.0"" standalone=""yes""?>" + System.Environment.NewLine + "<domainList>"
-            htmlFooter = "</domainList>"
+            xmlHeader = "<?xml version=""1.0"" standalone=""yes""?>" + System.Environment.NewLine + "<domainList>"
+            xmlFooter = "</domainList>"
 
         End If
 
@@ -89,7 +89,7 @@ Public Class Form1
             'Corrupt lines are skipped and parsing continues.
             Dim csvString, xmlString As String
             Dim currentDomainName, currentDomainTLD, fileName, expireDateString As String
-            Dim currentDate, currentCharCount As Integer
+            Dim dotPosition, currentCharCount As Integer
             While Not MyReader.EndOfData
                 If bgWorker.CancellationPending = True Then
                     e.Cancel = True
@@ -98,9 +98,9 @@ Public Class Form1
                     Try
                         'build a fileWriter using a stream based on Current Output Type and Domain Name
                         currentRow = MyReader.ReadFields()
-                        currentDate = InStr(currentRow(0), ".")
-                        currentDomainName = currentRow(0).Substring(0, currentDate - 1)
-                        currentDomainTLD = currentRow(0).Substring(currentDate)
+                        dotPosition = InStr(currentRow(0), ".")
+                        currentDomainName = currentRow(0).Substring(0, dotPosition - 1)
+                        currentDomainTLD = currentRow(0).Substring(dotPosition)
                         currentCharCount = currentDomainName.Length
                         expireDateString = Replace(currentRow(1), " 12:00:00 AM", "")
                         If currentCharCount <= 5 Then
