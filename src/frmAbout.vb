@@ -15,32 +15,32 @@ Public Class frmAbout
     Private Sub lljoepe_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles lljoepe.LinkClicked
         'Clicks Link
         e.Link.Visited = True
-        Dim dt As String = e.Link.LinkData
-        System.Diagnostics.Process.Start(dt)
+        Dim url As String = e.Link.LinkData
+        System.Diagnostics.Process.Start(url)
     End Sub
 
     Private Sub llvelsatro_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llvelsatro.LinkClicked
         'Clicks Link
         e.Link.Visited = True
-        Dim dt As String = e.Link.LinkData
-        System.Diagnostics.Process.Start(dt)
+        Dim url As String = e.Link.LinkData
+        System.Diagnostics.Process.Start(url)
     End Sub
 
     Private Sub RichTextBox1_TextChanged(sender As System.Object, e As System.EventArgs) Handles RichTextBox1.TextChanged
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llPayPalDonate.LinkClicked
+    Private Sub llPayPalDonate_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llPayPalDonate.LinkClicked
         'Clicks Link
         e.Link.Visited = True
-        Dim dt As String = e.Link.LinkData
-        System.Diagnostics.Process.Start(dt)
+        Dim url As String = e.Link.LinkData
+        System.Diagnostics.Process.Start(url)
     End Sub
 
     Private Sub llDonateCoin_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles llDonateCoin.LinkClicked
         'Clicks Link
         e.Link.Visited = True
-        Dim dt As String = e.Link.LinkData
-        System.Diagnostics.Process.Start(dt)
+        Dim url As String = e.Link.LinkData
+        System.Diagnostics.Process.Start(url)
     End Sub
 End Class
